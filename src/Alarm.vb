@@ -45,6 +45,9 @@ Public Class Alarm
     Dim Mhdl As Long
     Dim SaveHeight As Integer
     Dim NeedUpd8 As Boolean
+    ' Mono's grid raises no row header click events, and deletes rows without UserDeletingRow and
+    ' UserDeletedRow; the handlers below raise them there as Windows does.
+    Dim OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     Private Sub Alarm_FormClosing(ByVal sender As Object, _
               ByVal e As System.Windows.Forms.FormClosingEventArgs) _
@@ -89,7 +92,7 @@ Public Class Alarm
 
         Dim WindowsDir As String
 
-        WindowsDir = Environment.SystemDirectory
+        WindowsDir = Environ("windir") & "\System32"
         Dim thePos As Integer = InStr(LCase(WindowsDir), "\system32")
         ' Agent characters live in a folder next to system32, e.g. "C:\Windows\System32" gives
         ' "C:\Windows\msagent\chars\*.acs".
@@ -502,7 +505,7 @@ EditFields:
             ii = InStr(DGrid.Rows(e.RowIndex).Cells(2).Value, " ")
             Wrk = Mid(DGrid.Rows(e.RowIndex).Cells(2).Value, 1, ii - 1)
             ' Builds TimeSort, e.g. "3:05 PM" becomes "03:05" and then "15:05". "12:30 PM" stays
-            ' "12:30".
+            ' "12:30", and "12:30 AM" becomes "00:30".
             If Len(Wrk) = 4 Then
                 Wrk = "0" & Wrk
             End If
@@ -513,6 +516,8 @@ EditFields:
                     HoldTm = HoldTm + 12
                     Mid(Wrk, 1, 2) = HoldTm.ToString
                 End If
+            ElseIf Mid(Wrk, 1, 2) = "12" Then
+                Mid(Wrk, 1, 2) = "00"
             End If
 
             ' save military time for TIMER1 access later
@@ -642,6 +647,25 @@ TimeError:
         Timer1.Enabled = True
     End Sub
 
+    Private Sub DGrid_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DGrid.MouseClick, DGrid.MouseDoubleClick
+        Dim Hit As DataGridView.HitTestInfo = DGrid.HitTest(e.X, e.Y)
+        If Not OnMono Or Hit.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        Dim Args As New DataGridViewCellMouseEventArgs(-1, Hit.RowIndex, e.X, e.Y, e)
+        If e.Clicks = 1 Then DGrid_RowHeaderMouseClick(DGrid, Args) Else DGrid_RowHeaderMouseDoubleClick(DGrid, Args)
+    End Sub
+
+    Private Sub DGrid_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DGrid.KeyDown
+        If Not OnMono Or e.KeyCode <> Keys.Delete Then Exit Sub
+        For Each Rw As DataGridViewRow In DGrid.SelectedRows.Cast(Of DataGridViewRow).ToList()
+            If Rw.IsNewRow Then Continue For
+            Dim Deleting As New DataGridViewRowCancelEventArgs(Rw)
+            DGrid_UserDeletingRow(DGrid, Deleting)
+            If Not Deleting.Cancel Then DGrid.Rows.Remove(Rw) : DGrid_UserDeletedRow(DGrid, New DataGridViewRowEventArgs(Rw))
+        Next
+        ' Nothing is left selected for Mono's own deletion.
+        DGrid.ClearSelection()
+    End Sub
+
     Private Sub UpdateGrid()
         Dim PaSpl() As String
         Dim EndItem As Integer
@@ -650,12 +674,15 @@ TimeError:
         ' The last element is the target row index. The elements before it are copied into that
         ' row's cells by column index.
         EndItem = CInt(PaSpl(PaSpl.GetUpperBound(0)))
-        For ii = 0 To PaSpl.GetUpperBound(0) - 1
-            DGrid.Rows(EndItem).Cells(ii).Value = PaSpl(ii)
-        Next
-        ' Editing the placeholder row creates a new reminder, so the last row must be included in
-        ' the save.
-        If EndItem = DGrid.RowCount - 1 Then IsLast = True
+        ' A reminder made from the placeholder row is added to the table as a row of its own, so
+        ' the placeholder stays last and is not saved.
+        If EndItem = DGrid.RowCount - 1 Then
+            dv.Table.Rows.Add(PaSpl.Take(DGrid.ColumnCount).ToArray())
+        Else
+            For ii = 0 To PaSpl.GetUpperBound(0) - 1
+                DGrid.Rows(EndItem).Cells(ii).Value = PaSpl(ii)
+            Next
+        End If
         ' Update events file on disk
         UpdateEventsFile(IsLast)
         DGrid.Sort(DGrid.Columns.Item(1), System.ComponentModel.ListSortDirection.Descending)
@@ -752,9 +779,14 @@ TimeError:
 
     Private Sub SetLastRowMsg()
         Dim rr As Integer = DGrid.RowCount - 1
-        ' The hint text lives in the placeholder row's Descr cell and has to be set again after
-        ' each rebind.
-        DGrid.Rows(rr).Cells(0).Value = "Click the '*' to add a Reminder."
+        ' The hint text is shown in the placeholder row's empty Descr cell and has to be set again
+        ' after each rebind.
+        DGrid.Rows(rr).Cells(0).Style.NullValue = "Click the '*' to add a Reminder."
+    End Sub
+
+    Private Sub DGrid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DGrid.CellFormatting
+        ' Mono paints an empty cell where Windows paints the style's NullValue.
+        If e.Value Is Nothing Then e.Value = e.CellStyle.NullValue : e.FormattingApplied = True
     End Sub
 
     Private Sub Alarm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -830,10 +862,11 @@ TimeError:
             If DateDiff(DateInterval.Day, tdt, Date.Today) = 0 Then
                 twt = DGrid.Rows(ii).Cells(2).Value
                 pMin = InStr(twt, ":")
-                ' Converts "h:mm XM" to a 24-hour hour. "12:xx PM" stays 12.
+                ' Converts "h:mm XM" to a 24-hour hour. "12:xx PM" stays 12, and "12:xx AM" is 0.
                 pHr = Val(Mid(twt, 1, pMin - 1))
                 pMin = Val(Mid(twt, pMin + 1, 2))
                 If InStr(twt, "PM") > 0 And pHr <> 12 Then pHr = pHr + 12
+                If InStr(twt, "AM") > 0 And pHr = 12 Then pHr = 0
 
                 ' If the time is now
                 If Hour(Now) = pHr And Minute(Now) = pMin Then

@@ -37,7 +37,7 @@ Public Class EventFrm
         ListTm3.Items.Add("PM")
         'LOAD CHARACTER DRIVES
         TxtAway.Text = ""
-        DirServer = Environment.SystemDirectory
+        DirServer = Environ("windir") & "\System32"
         ' "C:\Windows\System32" gives "C:\Windows\msagent\chars\*.acs".
         SysPos = InStr(LCase(DirServer), "\system32")
         DirScreenSavers = Mid$(DirServer, 1, SysPos - 1) & "\msagent\chars\*.acs"
@@ -217,7 +217,8 @@ Public Class EventFrm
         jj = InStr(TxtTm.Text, " ")
         TmStr = Mid$(TxtTm.Text, 1, jj - 1)
         ' Converts to 24-hour: "3:07 PM" becomes "03:07", then "15:07". The new hour 13 to 23 is
-        ' always two digits, so Mid$ replaces it in place. "12:xx PM" stays as it is.
+        ' always two digits, so Mid$ replaces it in place. "12:xx PM" stays as it is, and
+        ' "12:xx AM" becomes "00:xx".
         If Len(TmStr) = 4 Then TmStr = "0" & TmStr
         If InStr(TxtTm.Text, "PM") > 0 Then
             Hrs = CInt(Val(Mid$(TmStr, 1, 2)))
@@ -225,6 +226,8 @@ Public Class EventFrm
                 Hrs = Hrs + 12
                 Mid$(TmStr, 1, 2) = Hrs.ToString()
             End If
+        ElseIf Mid$(TmStr, 1, 2) = "12" Then
+            Mid$(TmStr, 1, 2) = "00"
         End If
         sb.Append(TmStr)
         sb.Append(Delm)

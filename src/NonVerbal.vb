@@ -110,7 +110,7 @@ Label1:
         Dim i As Integer
 
         'add agents to dropdown list
-        testStr = Environment.SystemDirectory
+        testStr = Environ("windir") & "\System32"
         i = InStr(LCase(testStr), "\system32")
         ' This derives the Windows folder from the system directory. For example,
         ' "C:\Windows\System32" gives i = 11, Mid keeps "C:\Windows", and the search pattern

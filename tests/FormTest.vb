@@ -1,0 +1,110 @@
+Imports System.Reflection
+
+' Each test starts in a fresh data folder, the working folder, with the program's forms made
+' anew; the steps it queues answer the program's message boxes and act in its dialogs as a user
+' would, each once its condition holds.
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "wikalarm-" & Guid.NewGuid.ToString("N"))
+    Protected ReadOnly Said As New List(Of String)
+    Friend ReadOnly Forms As TAlarm8.My.MyProject.MyForms = TAlarm8.My.MyProject.Forms
+    Private ReadOnly Pending As New Queue(Of KeyValuePair(Of Func(Of Boolean), Action))
+    Private WithEvents Poll As New Timer With {.Interval = 50}
+    Private Failure As Exception
+
+    Protected Sub New()
+        Directory.CreateDirectory(Folder)
+        Environment.CurrentDirectory = Folder
+        AddHandler Application.ThreadException, AddressOf Failed
+        Poll.Start()
+    End Sub
+
+    Protected Function DataFile(ByVal Name As String) As String
+        Return Path.Combine(Folder, Name)
+    End Function
+
+    ' An events line with the ten fields in grid order.
+    Protected Shared Function EventLine(ByVal Descr As String, ByVal Dat As Date, ByVal Tim As String, _
+          Optional ByVal Via As Integer = 1, Optional ByVal Agent As Integer = -1, Optional ByVal FilName As String = "") As String
+        Dim Sort As String = CDate(Tim).ToString("HH:mm")
+        Return String.Join("~", {Descr, Dat.ToShortDateString, Tim, "0", Descr & " now", Agent.ToString, "0", Sort, Via.ToString, FilName})
+    End Function
+
+    ' A data folder of a program that has run before: its events, and an areg of today.
+    Protected Sub WriteData(ByVal ParamArray Lines() As String)
+        File.WriteAllLines(DataFile("events"), Lines.Concat({"eoj"}))
+        File.WriteAllText(DataFile("areg"), Date.Today.ToString("MM/dd/yy") & "09:00" & Space(7) & "E" & vbCrLf)
+    End Sub
+
+    Protected Function Events() As String()
+        Return File.ReadAllLines(DataFile("events"))
+    End Function
+
+    Protected Sub Await(ByVal Ready As Func(Of Boolean), ByVal Act As Action)
+        Pending.Enqueue(New KeyValuePair(Of Func(Of Boolean), Action)(Ready, Act))
+    End Sub
+
+    Protected Sub Await(ByVal Shown As Form, ByVal Act As Action)
+        Await(Function() Shown.Visible, Act)
+    End Sub
+
+    ' Answers the next message box with the button of that text, and keeps what it said.
+    Protected Sub Answer(ByVal Button As String)
+        Await(Function() MessageBoxShown() IsNot Nothing, _
+              Sub()
+                  Dim Box As Form = MessageBoxShown()
+                  Said.Add(CStr(Field(Box, "msgbox_text")))
+                  CType(Field(Box, "buttons"), Button()).First(Function(B) B IsNot Nothing AndAlso B.Text = Button).PerformClick()
+              End Sub)
+    End Sub
+
+    Private Shared Function MessageBoxShown() As Form
+        Return Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.GetType.Name = "MessageBoxForm" And F.Visible)
+    End Function
+
+    Protected Shared Function Field(ByVal Owner As Object, ByVal Name As String) As Object
+        Return Owner.GetType.GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Owner)
+    End Function
+
+    ' Raises a control's event through its protected On... method, as the user's action does.
+    Protected Shared Sub Raise(ByVal Ctl As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Ctl.GetType.GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl, {Args})
+    End Sub
+
+    ' Does Start, then handles events until every queued step has run.
+    Protected Sub Run(ByVal Start As Action, Optional ByVal Seconds As Integer = 60)
+        Start()
+        Dim Limit As Date = Now.AddSeconds(Seconds)
+        Do While Pending.Count > 0 And Failure Is Nothing And Now < Limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        If Failure IsNot Nothing Then Throw New Exception("Failed in a step", Failure)
+        Assert.True(Pending.Count = 0, "A step never became ready")
+    End Sub
+
+    Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
+        Try
+            If Pending.Count > 0 AndAlso Pending.Peek.Key.Invoke() Then Pending.Dequeue.Value.Invoke()
+        Catch ex As Exception
+            Failed(Me, New Threading.ThreadExceptionEventArgs(ex))
+        End Try
+    End Sub
+
+    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        If Failure Is Nothing Then Failure = e.Exception
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Poll.Dispose()
+        RemoveHandler Application.ThreadException, AddressOf Failed
+        Forms.Alarm = Nothing
+        Forms.EventFrm = Nothing
+        Forms.NonVerbal = Nothing
+        Forms.HelpTa = Nothing
+        Forms.SetColors = Nothing
+        Forms.Form1 = Nothing
+        Module1.DoReg = False
+    End Sub
+End Class
