@@ -660,7 +660,7 @@ TimeError:
             If Rw.IsNewRow Then Continue For
             Dim Deleting As New DataGridViewRowCancelEventArgs(Rw)
             DGrid_UserDeletingRow(DGrid, Deleting)
-            If Not Deleting.Cancel Then DGrid.Rows.Remove(Rw) : DGrid_UserDeletedRow(DGrid, New DataGridViewRowEventArgs(Rw))
+            If Not Deleting.Cancel Then dv(Rw.Index).Delete() : DGrid_UserDeletedRow(DGrid, New DataGridViewRowEventArgs(Rw))
         Next
         ' Nothing is left selected for Mono's own deletion.
         DGrid.ClearSelection()
@@ -787,6 +787,11 @@ TimeError:
     Private Sub DGrid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DGrid.CellFormatting
         ' Mono paints an empty cell where Windows paints the style's NullValue.
         If e.Value Is Nothing Then e.Value = e.CellStyle.NullValue : e.FormattingApplied = True
+    End Sub
+
+    Private Sub Alarm_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Mono leaves this window disabled after a dialog that ends by hiding instead of closing.
+        If Visible Then Enabled = True
     End Sub
 
     Private Sub Alarm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize

@@ -412,6 +412,8 @@ Public Class EventFrm
                 snd.Play()                          ' plays
                 snd = Nothing
         End Select
+        ' Mono leaves this form disabled after the reminder screen's dialog, which ends by hiding.
+        Me.Enabled = True
 
 
     End Sub

@@ -78,6 +78,8 @@ Public Class HelpTa
             BackColor = Color.FromArgb(Rgb(0, 0), Rgb(0, 1), Rgb(0, 2))
             Alarm.BackColor = Color.FromArgb(Rgb(0, 0), Rgb(0, 1), Rgb(0, 2))
             Me.Visible = True
+            ' Mono leaves this form disabled after the colour dialog, which ends by hiding.
+            Me.Enabled = True
         End If
     End Sub
     Private Sub DoRegister() 'REQUEST REGISTRATION

@@ -11,12 +11,14 @@ Public MustInherit Class FormTest
     Friend ReadOnly Forms As TAlarm8.My.MyProject.MyForms = TAlarm8.My.MyProject.Forms
     Private ReadOnly Pending As New Queue(Of KeyValuePair(Of Func(Of Boolean), Action))
     Private WithEvents Poll As New Timer With {.Interval = 50}
+    Private ReadOnly Poster As New Control
     Private Failure As Exception
 
     Protected Sub New()
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
         AddHandler Application.ThreadException, AddressOf Failed
+        Poster.Handle.ToInt32()
         Poll.Start()
     End Sub
 
@@ -67,10 +69,55 @@ Public MustInherit Class FormTest
         Return Owner.GetType.GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Owner)
     End Function
 
-    ' Raises a control's event through its protected On... method, as the user's action does.
-    Protected Shared Sub Raise(ByVal Ctl As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Ctl.GetType.GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl, {Args})
+    ' Raises an event through its protected On... method, as the user's action does.
+    Protected Shared Sub Raise(ByVal Owner As Object, ByVal Method As String, Optional ByVal Args As EventArgs = Nothing)
+        Owner.GetType.GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, _
+              {If(Args, EventArgs.Empty).GetType}, Nothing).Invoke(Owner, {If(Args, EventArgs.Empty)})
     End Sub
+
+    ' A click (or double click) on the header of a row of the main window's grid.
+    Protected Sub ClickRowHeader(ByVal Row As Integer, Optional ByVal Clicks As Integer = 1)
+        Dim Cell As Rectangle = Forms.Alarm.DGrid.GetCellDisplayRectangle(-1, Row, False)
+        Dim Click As New MouseEventArgs(MouseButtons.Left, Clicks, Cell.X + 5, Cell.Y + 5, 0)
+        Raise(Forms.Alarm.DGrid, If(Clicks = 1, "OnMouseClick", "OnMouseDoubleClick"), Click)
+    End Sub
+
+    ' Shows the main window on the data folder, as the program starts.
+    Protected Sub StartAlarm()
+        Run(Sub() Forms.Alarm.Show())
+    End Sub
+
+    ' The time of a reminder due in this minute, not within five seconds of its end.
+    Protected Shared Function DueNow() As String
+        If Now.Second >= 55 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
+        Return Now.ToString("h:mm tt")
+    End Function
+
+    ' A one-second wave file of a tone.
+    Protected Function MakeWave() As String
+        Dim Wave As String = DataFile("tone.wav")
+        Using W As New BinaryWriter(File.Create(Wave))
+            W.Write("RIFF".ToCharArray) : W.Write(36 + 16000) : W.Write("WAVEfmt ".ToCharArray)
+            W.Write(16) : W.Write(CShort(1)) : W.Write(CShort(1)) : W.Write(8000) : W.Write(16000)
+            W.Write(CShort(2)) : W.Write(CShort(16)) : W.Write("data".ToCharArray) : W.Write(16000)
+            For I As Integer = 0 To 7999
+                W.Write(CShort(Math.Sin(I / 4.0) * 8000))
+            Next
+        End Using
+        Return Wave
+    End Function
+
+    ' Waits until the sound device's file holds what was played.
+    Protected Shared Function SoundPlayed() As Boolean
+        Dim Limit As Date = Now.AddSeconds(10)
+        Do Until File.Exists(SoundFile) AndAlso New FileInfo(SoundFile).Length > 0 Or Now > Limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(100)
+        Loop
+        Return File.Exists(SoundFile) AndAlso New FileInfo(SoundFile).Length > 0
+    End Function
+
+    Protected Const SoundFile As String = "/tmp/wikalarm-sound.raw"
 
     ' Does Start, then handles events until every queued step has run.
     Protected Sub Run(ByVal Start As Action, Optional ByVal Seconds As Integer = 60)
@@ -84,20 +131,28 @@ Public MustInherit Class FormTest
         Assert.True(Pending.Count = 0, "A step never became ready")
     End Sub
 
+    ' A ready step runs from the message loop, not in the timer's handler, so that the timer goes
+    ' on ticking while the step waits in a dialog.
     Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
-        Try
-            If Pending.Count > 0 AndAlso Pending.Peek.Key.Invoke() Then Pending.Dequeue.Value.Invoke()
-        Catch ex As Exception
-            Failed(Me, New Threading.ThreadExceptionEventArgs(ex))
-        End Try
+        If Pending.Count = 0 OrElse Not Pending.Peek.Key.Invoke() Then Exit Sub
+        Dim Act As Action = Pending.Dequeue.Value
+        Poster.BeginInvoke(Sub()
+                               Try
+                                   Act()
+                               Catch ex As Exception
+                                   Failed(Me, New Threading.ThreadExceptionEventArgs(ex))
+                               End Try
+                           End Sub)
     End Sub
 
     Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        Console.Error.WriteLine(e.Exception)
         If Failure Is Nothing Then Failure = e.Exception
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Poll.Dispose()
+        Poster.Dispose()
         RemoveHandler Application.ThreadException, AddressOf Failed
         Forms.Alarm = Nothing
         Forms.EventFrm = Nothing
