@@ -150,7 +150,7 @@ Public MustInherit Class FormTest
         If Failure Is Nothing Then Failure = e.Exception
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Poll.Dispose()
         Poster.Dispose()
         RemoveHandler Application.ThreadException, AddressOf Failed

@@ -8,14 +8,11 @@ Module Program
         Dim Done As New Threading.ManualResetEvent(False)
         Using Runner As AssemblyRunner = AssemblyRunner.WithoutAppDomain(GetType(Program).Assembly.Location)
             Runner.OnTestPassed = Sub(Info) Passed += 1
-            Runner.OnTestStarting = Sub(Info) Console.WriteLine("START " & Info.TestDisplayName)
             Runner.OnTestFailed = Sub(Info)
                                       Failed += 1
                                       Console.WriteLine("FAILED " & Info.TestDisplayName & ": " & Info.ExceptionMessage & vbLf & Info.ExceptionStackTrace)
                                   End Sub
             Runner.OnExecutionComplete = Sub(Info) Done.Set()
-            Dim Only As String = Environment.GetEnvironmentVariable("ONLY")
-            If Only <> "" Then Runner.TestCaseFilter = Function(T) T.DisplayName.Contains(Only)
             Runner.Start(parallel:=False)
             If Not Done.WaitOne(TimeSpan.FromMinutes(20)) Then Console.WriteLine("Tests did not end in time.") : Return 1
             Do While Runner.Status <> AssemblyRunnerStatus.Idle
