@@ -669,7 +669,6 @@ TimeError:
     Private Sub UpdateGrid()
         Dim PaSpl() As String
         Dim EndItem As Integer
-        Dim IsLast As Boolean = False
         PaSpl = Split(PassRow, "~")
         ' The last element is the target row index. The elements before it are copied into that
         ' row's cells by column index.
@@ -684,7 +683,7 @@ TimeError:
             Next
         End If
         ' Update events file on disk
-        UpdateEventsFile(IsLast)
+        UpdateEventsFile(False)
         DGrid.Sort(DGrid.Columns.Item(1), System.ComponentModel.ListSortDirection.Descending)
         DGrid.Sort(DGrid.Columns.Item(1), System.ComponentModel.ListSortDirection.Ascending)
         ' Whatever the two grid sorts leave behind, the final order comes from resetting dv.Sort
