@@ -65,6 +65,9 @@ Public Class Alarm
         ' The count includes this process, so a value above 1 means another copy with the same
         ' process name is already running.
         Dim xPvbrProcCount As Integer = System.Diagnostics.Process.GetProcessesByName(xProcessName).Length
+        ' Under Mono the other copies are named mono-sgen, with the program on their command line.
+        If OnMono Then xPvbrProcCount += Process.GetProcessesByName("mono-sgen").Count(Function(p) _
+              File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(Chr(0)).Any(Function(a) Path.GetFileName(a) = xProcessName & ".exe"))
         If xPvbrProcCount > 1 Then
             MsgBox(PTitle & " IS ALREADY RUNNING. " & vbCrLf & _
                   "CLICK IT ON THE TASKBAR TO REACTIVATE.", MsgBoxStyle.OkOnly, PTitle)

@@ -59,7 +59,12 @@ Public Class Form1
             strd.Close()
             strd = Nothing
             'fill the Datagrid
+            DGrid.DataSource = dSet
+            DGrid.DataMember = "Events"
             Dim LnkColSelect As New DataGridViewLinkColumn
+            ' Inserted at index 0 after binding, so the bound columns follow it; a link column
+            ' takes its settings once it is in the grid.
+            DGrid.Columns.Insert(0, LnkColSelect)
             With LnkColSelect
                 .Text = "Select"
                 .HeaderText = "Select"
@@ -69,11 +74,6 @@ Public Class Form1
                 .LinkBehavior = LinkBehavior.SystemDefault
                 .LinkColor = Color.Blue
             End With
-            ' Added before binding, so the link column stays at index 0 and the bound columns
-            ' follow it.
-            DGrid.Columns.Add(LnkColSelect)
-            DGrid.DataSource = dSet
-            DGrid.DataMember = "Events"
             Dim row As DataGridViewRow
             For Each row In DGrid.Rows
                 ' Row 0 of the cells is the link column added above.

@@ -65,9 +65,12 @@ Module Module1
         Next
     End Sub
 
-    ' The window title: the program's name, today's date and the time of day.
+    ' The window title: the program's name, the demo days left while unregistered, today's date
+    ' and the time of day.
     Public Sub GetTime(ByRef Text As String)
-        Text = PTitle & "     " & Date.Today & "     " & FormatDateTime(Now, DateFormat.LongTime)
+        Text = PTitle & "     "
+        If Not Branded And Not DoReg Then Text &= (14 - DateDiff("d", CDate(Mid(R1, 1, 8)), Date.Today)) & " Demo-days Left     "
+        Text &= Date.Today & "     " & FormatDateTime(Now, DateFormat.LongTime)
     End Sub
 
     ' Waits while the program goes on handling its events.

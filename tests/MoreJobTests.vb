@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.Drawing
 
 Public Class MoreJobTests
@@ -112,10 +113,9 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
-    Public Sub TrayIconRestoresTheWindowUnlessADialogIsOpen()
+    Public Sub TrayIconRestoresTheWindowUnlessADialogIsOpenAndMinimisingHidesIt()
         WriteData(EventLine("First", Date.Today.AddDays(1), "8:00 AM"))
         StartAlarm()
-        ' Minimising, which hides the window, needs a window manager; there is none here.
         Forms.Alarm.Hide()
         Raise(Forms.Alarm.NotifyIcon1, "OnClick")
         Assert.True(Forms.Alarm.Visible)
@@ -129,6 +129,35 @@ Public Class MoreJobTests
         Answer("OK")
         Run(Sub() ClickRowHeader(1))
         Assert.Equal("MUST COMPLETE THE EVENT MAINTENANCE SCREEN WHICH IS OPEN, FIRST", Said.Single)
+
+        ' Minimising goes through a window manager, which Xvfb lacks; the test starts one.
+        Dim Manager As Process = Process.Start("openbox")
+        For Wait As Integer = 1 To 100
+            Forms.Alarm.WindowState = FormWindowState.Minimized
+            Application.DoEvents()
+            If Not Forms.Alarm.Visible Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Manager.Kill()
+        Manager.WaitForExit()
+        Assert.False(Forms.Alarm.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TestScreenListsTheEventsAndSaysTheRowClicked()
+        Directory.CreateDirectory(DataFile("C:/progra~1/talarm"))
+        File.WriteAllLines(DataFile("C:/progra~1/talarm/events"), {"Date,Time,Descr,Freq,Agent", "12/17/2026,8:00 AM,Dentist,0,1", "", "12/18/2026,9:00 AM,Meeting,1,0"})
+        Dim Grid As DataGridView = Forms.Form1.DGrid
+        Answer("OK")
+        Run(Sub()
+                Forms.Form1.Show()
+                Raise(Grid, "OnCellContentClick", New DataGridViewCellEventArgs(0, 1))
+            End Sub)
+        Assert.Equal({"Select", "Dat", "Tim", "Descr", "Freq", "Agent"}, Grid.Columns.Cast(Of DataGridViewColumn).Select(Function(C) C.HeaderText))
+        Assert.Equal({"Select", "12/17/2026", "8:00 AM", "Dentist", 0, 1}, Grid.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(C) C.Value))
+        Assert.Equal("Meeting", Grid.Rows(1).Cells(3).Value)
+        Assert.Equal(3, Grid.RowCount)
+        Assert.Equal("Clicked in Row: 1", Said.Single)
     End Sub
 
     <Fact>

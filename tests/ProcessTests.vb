@@ -57,6 +57,18 @@ Public Class ProcessTests
         Assert.Equal(Installed, File.ReadAllText(DataFile("areg")))
     End Sub
 
+    <Fact>
+    Public Sub ASecondCopySaysItIsAlreadyRunning()
+        WriteData(EventLine("First", Date.Today.AddDays(1), "8:00 AM"))
+        Dim First As Process = StartProgram(Folder & "\")
+        Assert.True(Within(30, Function() Windows("^WikAlarm ") <> ""))
+        Dim Second As Process = StartProgram(Folder & "\")
+        Assert.True(Within(30, Function() Windows("^WikAlarm$") <> ""))
+        PressEnter(Windows("^WikAlarm$"))
+        Assert.True(Within(30, Function() Second.HasExited))
+        Assert.False(First.HasExited)
+    End Sub
+
     Public Overrides Sub Dispose()
         For Each Copy As Process In Started
             If Not Copy.HasExited Then Copy.Kill()

@@ -22,6 +22,7 @@ Public Class StartTests
         Assert.Equal({"Earlier", "Later", "Sooner", Nothing}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells(0).Value))
         Assert.Equal("Click the '*' to add a Reminder.", Grid.Rows(3).Cells(0).FormattedValue)
         Assert.True(Forms.Alarm.Timer1.Enabled)
+        Assert.StartsWith("WikAlarm     14 Demo-days Left     " & Date.Today.ToShortDateString, Forms.Alarm.Text)
         Assert.Empty(Said.Skip(1))
     End Sub
 End Class
