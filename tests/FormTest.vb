@@ -87,9 +87,10 @@ Public MustInherit Class FormTest
         Run(Sub() Forms.Alarm.Show())
     End Sub
 
-    ' The time of a reminder due in this minute, not within five seconds of its end.
+    ' The time of a reminder due in this minute, with twenty seconds of it left: the spoken
+    ' reminder waits eight seconds before the next one is due.
     Protected Shared Function DueNow() As String
-        If Now.Second >= 55 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
+        If Now.Second >= 40 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
         Return Now.ToString("h:mm tt")
     End Function
 

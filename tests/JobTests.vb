@@ -144,8 +144,11 @@ Public Class JobTests
                                                       Shown.Add(Forms.NonVerbal.LabNvMsg.Text)
                                                       Forms.NonVerbal.ButtClose.PerformClick()
                                                   End Sub)
-        Run(Sub() Raise(Forms.Alarm.Timer1, "OnTick"))
-        Console.SetOut(New StreamWriter(Console.OpenStandardOutput) With {.AutoFlush = True})
+        Try
+            Run(Sub() Raise(Forms.Alarm.Timer1, "OnTick"))
+        Finally
+            Console.SetOut(New StreamWriter(Console.OpenStandardOutput) With {.AutoFlush = True})
+        End Try
         Assert.Contains("MERLIN speaks: \spd=150\\pit=100\Pills now", Spoken.ToString)
         Assert.Contains("MERLIN plays: ", Spoken.ToString)
         Assert.Contains("MERLIN hides", Spoken.ToString)
