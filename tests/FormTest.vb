@@ -82,6 +82,14 @@ Public MustInherit Class FormTest
         Raise(Forms.Alarm.DGrid, If(Clicks = 1, "OnMouseClick", "OnMouseDoubleClick"), Click)
     End Sub
 
+    ' Types a time into a row of the main window's grid, as the user does.
+    Protected Shared Sub TypeInto(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Text As String)
+        Grid.CurrentCell = Grid.Rows(Row).Cells(2)
+        Grid.BeginEdit(True)
+        Grid.EditingControl.Text = Text
+        Grid.EndEdit()
+    End Sub
+
     ' Shows the main window on the data folder, as the program starts.
     Protected Sub StartAlarm()
         Run(Sub() Forms.Alarm.Show())

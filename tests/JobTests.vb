@@ -71,13 +71,6 @@ Public Class JobTests
         Assert.Contains("~21:05~", Events(0))
     End Sub
 
-    Private Shared Sub TypeInto(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Text As String)
-        Grid.CurrentCell = Grid.Rows(Row).Cells(2)
-        Grid.BeginEdit(True)
-        Grid.EditingControl.Text = Text
-        Grid.EndEdit()
-    End Sub
-
     <Fact>
     Public Sub DeleteAReminder()
         WriteData(EventLine("First", Date.Today.AddDays(1), "8:00 AM"), EventLine("Second", Date.Today.AddDays(2), "8:00 AM"))

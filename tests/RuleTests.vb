@@ -20,10 +20,7 @@ Public Class RuleTests
         WriteData(EventLine("Noon", Date.Today.AddDays(1), "12:30 PM"), EventLine("Morning", Date.Today.AddDays(1), "1:00 AM"))
         StartAlarm()
         Dim Grid As DataGridView = Forms.Alarm.DGrid
-        Grid.CurrentCell = Grid.Rows(0).Cells(2)
-        Grid.BeginEdit(True)
-        Grid.EditingControl.Text = "12:30 am"
-        Grid.EndEdit()
+        TypeInto(Grid, 0, "12:30 am")
         Assert.Equal("00:30", Grid.Rows(0).Cells(7).Value)
 
         Dim Frm = Forms.EventFrm
