@@ -567,14 +567,15 @@ TimeError:
 
         MsgBox("TIME MUST BE OF FORMAT: '99:99 XM'. REENTER.", vbOKOnly, PTitle)
         e.Cancel = True
-        ' Escape abandons the edit and restores the previous cell value.
-        SendKeys.Send(Chr(27))
+        ' Escape abandons the edit and restores the previous cell value. Mono's grid takes no sent
+        ' Escape, so there the edit is cancelled directly.
+        If OnMono Then DGrid.CancelEdit() Else SendKeys.Send(Chr(27))
     End Sub
 
     Private Sub DGrid_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGrid.DataError
         If e.ColumnIndex = 1 Then
             MsgBox("THE DATE ENTERED IS NOT VALID.  REENTER", vbOKOnly, PTitle)
-            SendKeys.Send(Chr(27))
+            If OnMono Then DGrid.CancelEdit() Else SendKeys.Send(Chr(27))
         End If
     End Sub
 

@@ -46,6 +46,7 @@ Partial Class HelpTa
         '
         'List1
         '
+        Me.List1.BackColor = System.Drawing.SystemColors.Window
         Me.List1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.List1.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
         Me.List1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -213,6 +213,7 @@ Partial Class SetColors
         '
         'List1
         '
+        Me.List1.BackColor = System.Drawing.SystemColors.Window
         Me.List1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.List1.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
         Me.List1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

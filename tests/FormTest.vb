@@ -82,9 +82,9 @@ Public MustInherit Class FormTest
         Raise(Forms.Alarm.DGrid, If(Clicks = 1, "OnMouseClick", "OnMouseDoubleClick"), Click)
     End Sub
 
-    ' Types a time into a row of the main window's grid, as the user does.
-    Protected Shared Sub TypeInto(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Text As String)
-        Grid.CurrentCell = Grid.Rows(Row).Cells(2)
+    ' Types a time, or a date in column 1, into a row of the main window's grid, as the user does.
+    Protected Shared Sub TypeInto(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Text As String, Optional ByVal Column As Integer = 2)
+        Grid.CurrentCell = Grid.Rows(Row).Cells(Column)
         Grid.BeginEdit(True)
         Grid.EditingControl.Text = Text
         Grid.EndEdit()
