@@ -332,13 +332,14 @@ Public Class Alarm
             .Columns.Add("Dat", System.Type.GetType("System.DateTime"))
             .Columns.Add("Tim", System.Type.GetType("System.String"))
             .Columns.Add("Expired", System.Type.GetType("System.Int32"))
-            .Columns.Add("Comment", System.Type.GetType("System.String"))
+            ' A row typed into the grid has no message and is shown as a message only (AlertVia 1).
+            .Columns.Add("Comment", System.Type.GetType("System.String")).DefaultValue = ""
             .Columns.Add("Agent", System.Type.GetType("System.Int32"))
             ' Column 6 is for snooze
             .Columns.Add("Snooze", System.Type.GetType("System.Int32"))
             .Columns.Add("TimeSort", System.Type.GetType("System.String"))
             ' Column 8 is Alert via; Verbal, NonVerbal, Both
-            .Columns.Add("AlertVia", System.Type.GetType("System.String"))
+            .Columns.Add("AlertVia", System.Type.GetType("System.String")).DefaultValue = "1"
             .Columns.Add("FilName", System.Type.GetType("System.String"))
 
         End With
@@ -368,6 +369,7 @@ Public Class Alarm
             bee.Item("Agent") = vArr(5)
             bee.Item("Comment") = vArr(4)
             ' Column 6 is for snooze
+            If vArr(6) <> "" Then bee.Item("Snooze") = vArr(6)
             bee.Item("TimeSort") = vArr(7)
             bee.Item("Alertvia") = vArr(8)
             bee.Item("FilName") = vArr(9)
@@ -395,7 +397,7 @@ NewRead:
         ' Grab a date and reformat its date, so we can adjust for longer formatted dates
         DGrid.Columns.Item(1).Width = 63
         ' Test for longer dates for non-US datetime formats
-        Dim FormatDate As String = Format(CDate("07/16/09"), "short date")
+        Dim FormatDate As String = Format(#7/16/2009#, "short date")
         If Len(FormatDate) > 8 Then
             DGrid.Columns.Item(1).Width = 80
             DGrid.Width += 16
@@ -707,6 +709,8 @@ TimeError:
 
         Dim xSkip As Integer
         Dim fil As Integer
+        ' A counter of its own: Timer1_Tick's loop over the rows calls this through TimerUpd8.
+        Dim ii As Integer
         Dim strmE As StreamWriter
         strmE = Nothing
 
@@ -722,7 +726,9 @@ TimeError:
             For fil = 0 To DGrid.ColumnCount - 1
 
                 If fil <> 1 Then
-                    strmE.Write(DGrid.Rows(ii).Cells(fil).Value & "")
+                    ' "~" parts the fields and a line break ends the line, so neither is written
+                    ' inside a field.
+                    strmE.Write(Replace(Replace(Replace(DGrid.Rows(ii).Cells(fil).Value & "", "~", "-"), vbCr, ""), vbLf, " "))
                 Else
                     Try
                         strmE.Write(Format(DGrid.Rows(ii).Cells(fil).Value, "short date"))
@@ -895,8 +901,9 @@ TimeError:
                             NonVerbal.LabAgent.Text = DGrid.Rows(ii).Cells(5).Value
                             ' Set agent to value in row
                             pMin = DGrid.Rows(ii).Cells(5).Value
-                            ' The stored agent number is used directly as a list index.
-                            EventFrm.CboAgent.SelectedIndex = pMin
+                            ' The stored agent number is used directly as a list index; a number past
+                            ' the listed characters selects none.
+                            EventFrm.CboAgent.SelectedIndex = If(pMin < EventFrm.CboAgent.Items.Count, pMin, -1)
 
                             If Not NonVerbal.Visible Then
                                 NonVerbal.ShowDialog()
@@ -939,8 +946,8 @@ NextRow:
 
     ''' <summary>
     ''' If the reminder dialog did not set EventUpdated, the row is marked expired and saved. If it
-    ''' did and SnoozeMin &gt; 0, the time moves to now plus SnoozeMin and Expired stays 0. For
-    ''' example, 9:58:10 PM plus 5 minutes gives "10:03 PM".
+    ''' did and SnoozeMin &gt; 0, the date, time and sort time move to now plus SnoozeMin and Expired
+    ''' stays 0. For example, 9:58:10 PM plus 5 minutes gives "10:03 PM".
     ''' </summary>
     Private Sub TimerUpd8(ByVal rw As Integer)
         ' This just occured.  Update files, then mark expired
@@ -964,6 +971,8 @@ NextRow:
                 Else
                     DGrid.Rows(rw).Cells(2).Value = Mid(xTime, 1, 5) & Mid(xTime, 9)
                 End If
+                DGrid.Rows(rw).Cells(1).Value = xDateOut.Date
+                DGrid.Rows(rw).Cells(7).Value = Format(xDateOut, "HH:mm")
 
                 ' Update Events file for a snooze
                 UpdateEventsFile(False)

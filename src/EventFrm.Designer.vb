@@ -337,7 +337,7 @@ Partial Class EventFrm
         'FileDialog
         '
         Me.FileDialog.DefaultExt = "wav"
-        Me.FileDialog.Filter = "*.wav|"
+        Me.FileDialog.Filter = "*.wav|*.wav"
         Me.FileDialog.InitialDirectory = "C:"
         Me.FileDialog.RestoreDirectory = True
         Me.FileDialog.Title = "Browse for Wave files."

@@ -5,9 +5,10 @@ Public Class EventFrm
     Private objChar As AgentObjects.IAgentCtlCharacterEx, AgChar As String
 
     Private Sub EventFrm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The form is never closed here; every Close call is cancelled, so Hide is what dismisses
-        ' it and the same instance with its field values is reused.
-        e.Cancel = True
+        ' The form is never closed by the user or the code; their Close calls are cancelled, so Hide
+        ' is what dismisses it and the same instance with its field values is reused. Windows
+        ' shutting down or the program ending still close it.
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
     End Sub
 
     Private Sub EventFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -71,7 +72,7 @@ Public Class EventFrm
         If Mid$(PassRow, 1, 3) = "~~~" Then
             TxtReminder.Text = ""
             TxtMsg.Text = ""
-            CboAgent.SelectedIndex = 0
+            If CboAgent.Items.Count > 0 Then CboAgent.SelectedIndex = 0
             CboVia.SelectedIndex = 0
         End If
 
@@ -132,9 +133,10 @@ Public Class EventFrm
         If TxtMsg.Text = "" Then TxtMsg.Text = Flds(0)
 
         'SELECT IF VERBAL MESSAGE OR NON-VERBAL LISTED
-        If Flds(5) <> "-1" And Flds(5) <> "" Then
+        ' With no characters installed, or fewer than the stored number, none is selected.
+        If Flds(5) <> "-1" And Flds(5) <> "" AndAlso CInt(Flds(5)) < CboAgent.Items.Count Then
             CboAgent.SelectedIndex = CInt(Flds(5))
-        Else
+        ElseIf CboAgent.Items.Count > 0 Then
             CboAgent.SelectedIndex = 0
         End If
 
@@ -146,7 +148,7 @@ Public Class EventFrm
             LinkWave.Visible = False
             CboAgent.Visible = True
             ' Resets the character to the first entry, overriding the index picked from field 5.
-            CboAgent.SelectedIndex = 0
+            If CboAgent.Items.Count > 0 Then CboAgent.SelectedIndex = 0
             CboVia.SelectedIndex = 0
         Else
             'SELECT IF VERBAL MESSAGE OR NON-VERBAL LISTED
@@ -197,7 +199,8 @@ Public Class EventFrm
         Dim sb As System.Text.StringBuilder
         sb = New System.Text.StringBuilder
         Dim Delm As String = "~"
-        sb.Append(TxtReminder.Text)
+        ' A "~" typed in the texts would part the fields.
+        sb.Append(Replace(TxtReminder.Text, Delm, "-"))
         sb.Append(Delm)
         sb.Append(TxtDt.Text)
         sb.Append(Delm)
@@ -205,7 +208,7 @@ Public Class EventFrm
         sb.Append(Delm)
         sb.Append("0")
         sb.Append(Delm)
-        sb.Append(TxtMsg.Text)
+        sb.Append(Replace(TxtMsg.Text, Delm, "-"))
         sb.Append(Delm)
         ' The character list is hidden for any alert type but 0, so field 5 is -1 except for
         ' spoken alerts.
@@ -272,8 +275,9 @@ Public Class EventFrm
     End Sub
 
     Private Sub TxtAway_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtAway.LostFocus
-        ' Runs on every focus loss, even when the box is empty: Val gives 0 for blank or
-        ' non-numeric text, so the time becomes now and the date today.
+        ' An empty box, passed on the way to another field, keeps the chosen date and time. Val
+        ' gives 0 for non-numeric text, so the time becomes now and the date today.
+        If TxtAway.Text = "" Then Exit Sub
         Dim dt As DateTime = DateAdd(DateInterval.Minute, Val(TxtAway.Text), Now)
         Dim aa As String = FormatDateTime(dt, DateFormat.LongTime)
         jj = InStr(aa, ":")
@@ -340,7 +344,7 @@ Public Class EventFrm
     End Sub
 
     Private Sub FindWaveFile()
-        FileDialog.Filter = "*.wav|"
+        FileDialog.Filter = "*.wav|*.wav"
         If FileDialog.ShowDialog() = DialogResult.OK Then
             ' Accepts any path that contains ".wav" in any case.
             If InStr(LCase(FileDialog.FileName), ".wav") = 0 Then

@@ -38,12 +38,12 @@ Public Class Form1
             Dim rowOfData As DataRow
             While (Not strd.EndOfStream)
                 strng = strd.ReadLine()
-                ' Shorter lines are skipped as blank; a kept line must still have at least five
-                ' comma-separated fields, or words(4) throws.
+                ' Shorter lines are skipped as blank, and so are lines of fewer than five
+                ' comma-separated fields.
                 If Len(strng) >= 5 Then
                     words = Split(strng, ",")
                     ' Skip the header line, recognised by "Date" as its first field.
-                    If words(0) = "Date" Then Continue While
+                    If words(0) = "Date" Or words.Length < 5 Then Continue While
                     rowOfData = .NewRow()
                     rowOfData("Dat") = words(0)
                     rowOfData("Tim") = words(1)

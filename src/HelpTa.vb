@@ -3,7 +3,7 @@ Imports System.IO
 Public Class HelpTa
 
     Private Sub HelpTa_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = True 'UNABLE TO CLOSE APP FROM THIS FORM - ONLY BY THEIR MENU FORM
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True 'UNABLE TO CLOSE APP FROM THIS FORM - ONLY BY THEIR MENU FORM
     End Sub
 
     Private Sub HelpTa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -10,9 +10,10 @@ Public Class NonVerbal
     '#################################################
 
     Private Sub NonVerbal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Every close request is cancelled, so Me.Close() has no effect. The form only goes away
-        ' through Hide and Dispose in ButtClose_Click.
-        e.Cancel = True
+        ' The user's and the code's close requests are cancelled, so Me.Close() has no effect. The
+        ' form only goes away through Hide and Dispose in ButtClose_Click, or when Windows shuts
+        ' down or the program ends.
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
     End Sub
 
     Private Sub ButtClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtClose.Click
@@ -138,7 +139,8 @@ Label1:
             EventFrm.CboAgent.Enabled = False
         End If
 
-        EventFrm.CboAgent.SelectedIndex = AgNum
+        ' A number past the listed characters selects none, so the Item lookup below fails.
+        EventFrm.CboAgent.SelectedIndex = If(AgNum < EventFrm.CboAgent.Items.Count, AgNum, -1)
         AgChar = EventFrm.CboAgent.SelectedItem
         Try
             ' A load failure is swallowed here. It surfaces at the Item lookup below, which then

@@ -2,6 +2,9 @@ Public Class SetColors
 
 #Region "Form Declarations"
 
+    ' The colours as loaded, which Cancel puts back.
+    Private KeptRgb(,) As Integer
+
     Private Sub SetColors_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Dim F1 As String      'formatted file source
@@ -74,6 +77,7 @@ Public Class SetColors
             Stream_Reader.Close()
             Stream_Reader = Nothing
         End Try
+        KeptRgb = Rgb.Clone()
 
         '-----------------------------------------------------------------------
         PaintScreen(Me)
@@ -87,6 +91,7 @@ Public Class SetColors
     End Sub
 
     Private Sub ButtCan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtCan.Click
+        Rgb = KeptRgb
         Me.Hide()
     End Sub
 
@@ -110,9 +115,9 @@ Public Class SetColors
 
 
     Private Sub SetColors_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Every close request is cancelled, including Me.Close in ButtSave_Click, so the form is
-        ' only hidden or disposed.
-        e.Cancel = True
+        ' The user's and the code's close requests are cancelled, including Me.Close in
+        ' ButtSave_Click, so the form is only hidden or disposed; Windows shutdown still closes it.
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
     End Sub
 
     Private Sub List1_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles List1.DrawItem

@@ -29,6 +29,22 @@ Public Class JobTests
         Assert.Equal(3, Events.Length)
         Assert.Equal({"Take the pills", "First", Nothing}, Forms.Alarm.DGrid.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells(0).Value))
         Assert.True(Forms.Alarm.Visible And Forms.Alarm.Enabled)
+
+        ' With no agent characters installed, a spoken reminder is saved with none.
+        Dim Windir As String = Environ("windir")
+        Environment.SetEnvironmentVariable("windir", Folder)
+        Await(Frm, Sub()
+                       Frm.TxtReminder.Text = "Call home"
+                       Raise(Frm.LinkTomorrow, "OnClick")
+                       Frm.ButtSave.PerformClick()
+                   End Sub)
+        Try
+            Run(Sub() ClickRowHeader(2))
+        Finally
+            Environment.SetEnvironmentVariable("windir", Windir)
+        End Try
+        Dim Fields() As String = Events.Single(Function(L) L.StartsWith("Call home~" & Tomorrow & "~")).Split("~"c)
+        Assert.Equal({"-1", "0"}, {Fields(5), Fields(8)})
     End Sub
 
     <Fact>
@@ -43,12 +59,14 @@ Public Class JobTests
 
         Await(Frm, Sub()
                        Assert.Equal("First", Frm.TxtReminder.Text)
-                       Frm.TxtReminder.Text = "First, later"
+                       Frm.TxtReminder.Text = "First ~ later"
+                       Frm.TxtMsg.Text = "Bring the card" & vbCrLf & "and the keys"
                        Frm.ListTm1.SelectedItem = 10
                        Frm.ButtSave.PerformClick()
                    End Sub)
         Run(Sub() ClickRowHeader(0, 2))
-        Assert.StartsWith("First, later~" & Date.Today.AddDays(1).ToShortDateString & "~10:00 AM~0~", Events(0))
+        Assert.StartsWith("First - later~" & Date.Today.AddDays(1).ToShortDateString & "~10:00 AM~0~Bring the card and the keys~", Events(0))
+        Assert.Equal(10, Events(0).Split("~"c).Length)
         Assert.StartsWith("Second~", Events(1))
     End Sub
 
@@ -104,13 +122,14 @@ Public Class JobTests
     Public Sub ADueMessageShowsAndIsClosedOrSnoozed()
         WriteData(EventLine("Pills", Date.Today, DueNow()))
         StartAlarm()
-        Dim Shown As String = Nothing
-        Await(Function() Forms.NonVerbal.Visible, Sub()
-                                                      Shown = Forms.NonVerbal.LabNvMsg.Text
-                                                      Forms.NonVerbal.ButtClose.PerformClick()
-                                                  End Sub)
+        Dim Shown As New List(Of String)
+        Dim CloseShown As Action = Sub()
+                                       Shown.Add(Forms.NonVerbal.LabNvMsg.Text)
+                                       Forms.NonVerbal.ButtClose.PerformClick()
+                                   End Sub
+        Await(Function() Forms.NonVerbal.Visible, CloseShown)
         Run(Sub() Raise(Forms.Alarm.Timer1, "OnTick"))
-        Assert.Contains("Pills now", Shown)
+        Assert.Contains("Pills now", Shown.Single)
         Assert.Equal("1", Events(0).Split("~"c)(3))
 
         WriteData(EventLine("Pills", Date.Today, DueNow()))
@@ -124,13 +143,28 @@ Public Class JobTests
         Run(Sub() Raise(Forms.Alarm.Timer1, "OnTick"))
         Dim Fields() As String = Events(0).Split("~"c)
         Assert.Equal(Now.AddMinutes(10).ToString("h:mm tt"), Fields(2))
+        Assert.Equal(Now.AddMinutes(10).ToString("HH:mm"), Fields(7))
+        Assert.Equal(Now.AddMinutes(10).ToShortDateString, Fields(1))
         Assert.Equal("0", Fields(3))
+
+        ' A reminder typed into the grid has only its text, date and time.
+        WriteData(EventLine("Later", Date.Today.AddDays(1), "8:00 AM"))
+        Forms.Alarm = Nothing
+        StartAlarm()
+        Dim Typed As DataRowView = CType(Forms.Alarm.DGrid.DataSource, DataView).AddNew()
+        Typed.Row.ItemArray = {"Walk", Date.Today, DueNow(), 0}
+        Typed.EndEdit()
+        Await(Function() Forms.NonVerbal.Visible, CloseShown)
+        Run(Sub() Raise(Forms.Alarm.Timer1, "OnTick"))
+        Assert.Contains("Walk", Shown(1))
     End Sub
 
     <Fact>
     Public Sub ADueVerbalMessageIsSpokenOrShownWithoutItsCharacter()
-        WriteData(EventLine("Pills", Date.Today, DueNow(), 0, 0), EventLine("Water", Date.Today, DueNow(), 0, -1))
+        WriteData(EventLine("Pills", Date.Today, DueNow(), 0, 0), EventLine("Water", Date.Today, DueNow(), 0, 7))
         StartAlarm()
+        ' Both reminders of the minute come in one tick.
+        Forms.Alarm.Timer1.Enabled = False
         Forms.Alarm.DGrid.Rows(0).Cells(5).Value = Forms.EventFrm.CboAgent.Items.IndexOf("MERLIN")
         Dim Spoken As New StringWriter, Shown As New List(Of String)
         Console.SetOut(Spoken)
@@ -176,6 +210,11 @@ Public Class JobTests
         Dim Spoken As New StringWriter, Shown As String = Nothing, Played As Boolean
         File.Delete(SoundFile)
         Await(Frm, Sub()
+                       Raise(Frm.LinkTomorrow, "OnClick")
+                       Frm.ListTm1.SelectedItem = 9
+                       Raise(Frm.TxtAway, "OnLostFocus")
+                       Assert.Equal(Date.Today.AddDays(1).ToShortDateString, Frm.TxtDt.Text)
+                       Assert.StartsWith("9:", Frm.TxtTm.Text)
                        Frm.TxtAway.Text = "30"
                        Raise(Frm.TxtAway, "OnLostFocus")
                        Assert.Equal(Now.AddMinutes(30).ToString("h:mm tt"), Frm.TxtTm.Text)

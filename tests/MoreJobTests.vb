@@ -146,7 +146,7 @@ Public Class MoreJobTests
     <Fact>
     Public Sub TestScreenListsTheEventsAndSaysTheRowClicked()
         Directory.CreateDirectory(DataFile("C:/progra~1/talarm"))
-        File.WriteAllLines(DataFile("C:/progra~1/talarm/events"), {"Date,Time,Descr,Freq,Agent", "12/17/2026,8:00 AM,Dentist,0,1", "", "12/18/2026,9:00 AM,Meeting,1,0"})
+        File.WriteAllLines(DataFile("C:/progra~1/talarm/events"), {"Date,Time,Descr,Freq,Agent", "12/17/2026,8:00 AM,Dentist,0,1", "", "Notes, none", "12/18/2026,9:00 AM,Meeting,1,0"})
         Dim Grid As DataGridView = Forms.Form1.DGrid
         Answer("OK")
         Run(Sub()

@@ -11,8 +11,18 @@ Public Class RuleTests
         StartAlarm()
         Forms.Alarm.DGrid.Rows(1).Cells(0).Value = "Bell rings"
         Raise(Forms.Alarm.DGrid, "OnUserDeletedRow", New DataGridViewRowEventArgs(Forms.Alarm.DGrid.Rows(0)))
-        ' Snooze, the seventh field, is not read back.
-        Assert.Equal({Spoken.Replace("~0~09:00~", "~~09:00~"), Wave.Replace("Bell~", "Bell rings~").Replace("~0~15:07~", "~~15:07~"), "eoj"}, Events)
+        Assert.Equal({Spoken, Wave.Replace("Bell~", "Bell rings~"), "eoj"}, Events)
+    End Sub
+
+    <Fact>
+    Public Sub TheUserClosesNoDialogButWindowsShutdownClosesEach()
+        For Each Dialog As Form In {CType(Forms.EventFrm, Form), Forms.NonVerbal, Forms.HelpTa, Forms.SetColors}
+            For Each Reason In {CloseReason.UserClosing, CloseReason.WindowsShutDown}
+                Dim Closing As New FormClosingEventArgs(Reason, False)
+                Raise(Dialog, "OnFormClosing", Closing)
+                Assert.Equal(Reason = CloseReason.UserClosing, Closing.Cancel)
+            Next
+        Next
     End Sub
 
     <Fact>

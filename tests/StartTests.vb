@@ -24,5 +24,19 @@ Public Class StartTests
         Assert.True(Forms.Alarm.Timer1.Enabled)
         Assert.StartsWith("WikAlarm     14 Demo-days Left     " & Date.Today.ToShortDateString, Forms.Alarm.Text)
         Assert.Empty(Said.Skip(1))
+        Forms.Alarm = Nothing
+
+        ' On a day-first system, with its install date written day first.
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            WriteData(EventLine("Later", Date.Today.AddDays(13), "9:00 AM"))
+            File.WriteAllText(DataFile("areg"), Date.Today.ToString("dd/MM/yy") & "09:00" & Space(7) & "E" & vbCrLf)
+            Run(Sub() Forms.Alarm.Show())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Assert.Equal(Date.Today.AddDays(13), Forms.Alarm.DGrid.Rows(0).Cells(1).Value)
+        Assert.Equal(80, Forms.Alarm.DGrid.Columns(1).Width)
     End Sub
 End Class
