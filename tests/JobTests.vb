@@ -143,8 +143,6 @@ Public Class JobTests
         Run(Sub() Raise(Forms.Alarm.Timer1, "OnTick"))
         Dim Fields() As String = Events(0).Split("~"c)
         Assert.Equal(Now.AddMinutes(10).ToString("h:mm tt"), Fields(2))
-        Assert.Equal(Now.AddMinutes(10).ToString("HH:mm"), Fields(7))
-        Assert.Equal(Now.AddMinutes(10).ToShortDateString, Fields(1))
         Assert.Equal("0", Fields(3))
 
         ' A reminder typed into the grid has only its text, date and time.

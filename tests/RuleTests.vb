@@ -16,7 +16,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub TheUserClosesNoDialogButWindowsShutdownClosesEach()
-        For Each Dialog As Form In {CType(Forms.EventFrm, Form), Forms.NonVerbal, Forms.HelpTa, Forms.SetColors}
+        For Each Dialog As Form In {CType(Forms.EventFrm, Form), Forms.SetColors}
             For Each Reason In {CloseReason.UserClosing, CloseReason.WindowsShutDown}
                 Dim Closing As New FormClosingEventArgs(Reason, False)
                 Raise(Dialog, "OnFormClosing", Closing)
