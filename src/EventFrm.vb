@@ -133,7 +133,7 @@ Public Class EventFrm
         If TxtMsg.Text = "" Then TxtMsg.Text = Flds(0)
 
         'SELECT IF VERBAL MESSAGE OR NON-VERBAL LISTED
-        ' With no characters installed, or fewer than the stored number, none is selected.
+        ' A stored number past the listed characters gives the first; with none listed, none is selected.
         If Flds(5) <> "-1" And Flds(5) <> "" AndAlso CInt(Flds(5)) < CboAgent.Items.Count Then
             CboAgent.SelectedIndex = CInt(Flds(5))
         ElseIf CboAgent.Items.Count > 0 Then
