@@ -64,11 +64,11 @@ Public Class Alarm
         Dim xProcessName As String = Process.GetCurrentProcess.ProcessName
         ' The count includes this process, so a value above 1 means another copy with the same
         ' process name is already running.
-        Dim xPvbrProcCount As Integer = System.Diagnostics.Process.GetProcessesByName(xProcessName).Length
+        Dim xProcCount As Integer = System.Diagnostics.Process.GetProcessesByName(xProcessName).Length
         ' Under Mono the other copies are named mono-sgen, with the program on their command line.
-        If OnMono Then xPvbrProcCount += Process.GetProcessesByName("mono-sgen").Count(Function(p) _
+        If OnMono Then xProcCount += Process.GetProcessesByName("mono-sgen").Count(Function(p) _
               File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(Chr(0)).Any(Function(a) Path.GetFileName(a) = xProcessName & ".exe"))
-        If xPvbrProcCount > 1 Then
+        If xProcCount > 1 Then
             MsgBox(PTitle & " IS ALREADY RUNNING. " & vbCrLf & _
                   "CLICK IT ON THE TASKBAR TO REACTIVATE.", MsgBoxStyle.OkOnly, PTitle)
             End
@@ -101,13 +101,13 @@ Public Class Alarm
         ' "C:\Windows\msagent\chars\*.acs".
         Dim strTemp As String = Mid(WindowsDir, 1, thePos - 1) & "\msagent\chars\*.acs"
         EventFrm.CboAgent.Items.Clear()
-        Dim xx2 As String
-        xx2 = Dir(strTemp)
-        While (Len(xx2) > 0)
+        Dim xCharFile As String
+        xCharFile = Dir(strTemp)
+        While (Len(xCharFile) > 0)
             ' The ".acs" extension is stripped. A row's Agent column stores an index into this
             ' list, so the file enumeration order decides which number maps to which character.
-            If Len(xx2) > 4 Then EventFrm.CboAgent.Items.Add(UCase(Mid(xx2, 1, Len(xx2) - 4)))
-            xx2 = Dir$()  ' Get next .acs file.
+            If Len(xCharFile) > 4 Then EventFrm.CboAgent.Items.Add(UCase(Mid(xCharFile, 1, Len(xCharFile) - 4)))
+            xCharFile = Dir$()  ' Get next .acs file.
         End While
 
         If Dir(EventDir & "events") = "" Then

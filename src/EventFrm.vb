@@ -13,7 +13,7 @@ Public Class EventFrm
 
     Private Sub EventFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.BackColor = Alarm.BackColor
-        Dim DirServer As String, DirScreenSavers As String, DirChar As String, DirStr As String, sTime As String
+        Dim DirServer As String, DirCharFiles As String, DirChar As String, DirStr As String, sTime As String
         Dim SysPos As Integer
         GetTime(sTime) 'SHOW SYSTEM TIME
         Me.Text = sTime
@@ -41,9 +41,9 @@ Public Class EventFrm
         DirServer = Environ("windir") & "\System32"
         ' "C:\Windows\System32" gives "C:\Windows\msagent\chars\*.acs".
         SysPos = InStr(LCase(DirServer), "\system32")
-        DirScreenSavers = Mid$(DirServer, 1, SysPos - 1) & "\msagent\chars\*.acs"
+        DirCharFiles = Mid$(DirServer, 1, SysPos - 1) & "\msagent\chars\*.acs"
         CboAgent.Items.Clear()
-        DirChar = Dir(DirScreenSavers)
+        DirChar = Dir(DirCharFiles)
         While Len(DirChar) > 0
             ' Drops the 4-character ".acs" extension; it is added back when the character is
             ' loaded.
@@ -258,7 +258,7 @@ Public Class EventFrm
         Me.Hide()
     End Sub
 
-    Private Sub TextBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TxtDt.MouseDown
+    Private Sub TxtDt_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TxtDt.MouseDown
         MsgBox("USE CALENDAR OR 'MINUTES AWAY', TO FILL IN THE DATE", , PTitle)
     End Sub
 
