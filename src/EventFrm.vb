@@ -185,7 +185,7 @@ Public Class EventFrm
                 ' Adds ":59" seconds so today's time counts as past only once its whole minute is
                 ' over: "3:07 PM" becomes "3:07:59 PM". Either warning still lets the save go on.
                 TimeStr = Mid$(TxtTm.Text, 1, jj - 1) & ":59" & Mid$(TxtTm.Text, jj)
-                dtDtTm = CDate(CStr(Date.Today) & " " & TimeStr)
+                dtDtTm = CDate(Date.Today & " " & TimeStr)
                 If DateDiff(DateInterval.Minute, dtDtTm, Date.Now) >= 0 Then
                     MsgBox("WARNING: THIS DATE AND TIME HAVE ALREADY PAST", , PTitle)
                 End If
@@ -371,7 +371,7 @@ Public Class EventFrm
                 Try
                     ' A load error is ignored; if the character is not available, the next block
                     ' throws and the message is shown as text.
-                    AxAgent1.Characters.Load(AgChar, CStr(AgChar & ".acs"))
+                    AxAgent1.Characters.Load(AgChar, AgChar & ".acs")
                 Catch ex As Exception
                 End Try
                 Try

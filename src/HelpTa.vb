@@ -126,7 +126,7 @@ Public Class HelpTa
     End Sub
     Private Sub SysInfo() 'INFO ABOUT THIS APP
         Dim X As String = "O/S: " & GetOSVersion() & vbCrLf
-        X &= "USER: " & Environment.UserName.ToString & " on " & Environment.MachineName.ToString & vbCrLf & vbCrLf
+        X &= "USER: " & Environment.UserName & " on " & Environment.MachineName & vbCrLf & vbCrLf
         X &= PTitle & "  V1.18" & vbCrLf
         X &= "VENDOR SOFTWARE" & vbCrLf
         X &= "www.vendor.example"

@@ -36,7 +36,7 @@ Label1:
         Me.Dispose()
 
         Try
-            AxAgent1.Characters.Unload((AgChar))
+            AxAgent1.Characters.Unload(AgChar)
         Catch
         End Try
 
@@ -258,11 +258,11 @@ Label1:
             ' Random.Next excludes its upper limit, so the last entry of PlayOpt is never picked.
             ' For lists built with a trailing space, that last entry is the empty string left by
             ' Split.
-            RndNum = oRand.next(0, (PlayOpt.GetUpperBound(0)))
+            RndNum = oRand.next(0, PlayOpt.GetUpperBound(0))
         Catch
             ' oRand is set to Nothing on close, so it is recreated here if a tick still arrives.
             oRand = New Random(System.DateTime.Now.Millisecond)
-            RndNum = oRand.next(0, (PlayOpt.GetUpperBound(0)))
+            RndNum = oRand.next(0, PlayOpt.GetUpperBound(0))
         End Try
 
         '    Now : activate random option
